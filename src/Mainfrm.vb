@@ -2,6 +2,14 @@ Imports System.Data.OleDb
 Partial Public Class Mainfrm
     Inherits System.Windows.Forms.Form
 
+    ' a is the frame every sender fills (address, command, data), b the polled reply, c the search
+    ' probe. Count is the next address Timer16 probes, Count1 the misses Timer8 counts.
+    Friend a(2), b(2), c(2) As Byte
+    Friend Flag, Count1, Data As Integer
+    Friend Count As Integer = 11
+    Friend sqlStr As String
+    Friend strConn As New OleDbConnection
+
 #Region "关闭窗体"
     Private Sub Mainfrm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The settings window is made topmost in Load. Dropping that first keeps it from covering
