@@ -67,6 +67,16 @@ Public Class Helpers
         Assert.True(Forms.Mainfrm.Comm1.IsOpen)
     End Sub
 
+    ''' <summary>
+    ''' Stops polling and lets a late reply land, so the next query's reply stands alone in the
+    ''' buffer, as it does when a user clicks between polls.
+    ''' </summary>
+    Public Shared Sub Quiet()
+        Forms.Mainfrm.Timer8.Stop()
+        Pump(100)
+        Forms.Mainfrm.Comm1.DiscardInBuffer()
+    End Sub
+
     Public Sub StopUnits()
         For Each p In procs
             If Not p.HasExited Then p.Kill()
