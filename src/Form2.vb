@@ -16,6 +16,12 @@ Public Class Form2
 
     End Sub
 
+    Private Sub Form2_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        ' Mainfrm hides this modal window to end the search. Windows then ends ShowDialog with
+        ' Cancel and enables the other windows again; Mono does so only when the result is set.
+        If Not Visible AndAlso Modal Then DialogResult = DialogResult.Cancel
+    End Sub
+
     Private Sub Timer1_Tick(sender As Object, e As EventArgs)
 
     End Sub

@@ -12,14 +12,14 @@ Public Class shezhi
     ''' Shows text on a prompt (tishi or tishi1) in the language Mainfrm's Combox1 holds, above this
     ''' window.
     ''' </summary>
-    Private Sub Tip(ByVal box As Object, ByVal chinese As String, ByVal english As String)
+    Private Sub Tip(ByVal box As Form, ByVal chinese As String, ByVal english As String)
         If Mainfrm.Combox1.Text = "Chinese" Then
-            box.l1.Text = chinese
-            box.Button1.Text = "确定"
+            box.Controls("l1").Text = chinese
+            box.Controls("Button1").Text = "确定"
             box.Text = "提示"
         Else
-            box.l1.Text = english
-            box.Button1.Text = "Sure"
+            box.Controls("l1").Text = english
+            box.Controls("Button1").Text = "Sure"
             box.Text = "Tip"
         End If
         Me.TopMost = False

@@ -77,9 +77,10 @@ Public Class Helpers
         Forms.Mainfrm.Comm1.DiscardInBuffer()
     End Sub
 
+    ' Stops the stand-in units; the line stays.
     Public Sub StopUnits()
-        For Each p In procs
-            If Not p.HasExited Then p.Kill()
+        For Each p In procs.Where(Function(x) x.StartInfo.FileName = "mono" AndAlso Not x.HasExited)
+            p.Kill()
         Next
     End Sub
 
@@ -119,6 +120,8 @@ Public Class Helpers
             f.Dispose()
         Next
         Forms.Mainfrm = Nothing
-        StopUnits()
+        For Each p In procs.Where(Function(x) Not x.HasExited)
+            p.Kill()
+        Next
     End Sub
 End Class

@@ -52,7 +52,7 @@ Module Units
 
     Sub Obey(ByVal address As Byte, ByVal command As Byte, ByVal data As Byte)
         For Each u In units.Where(Function(x) x.Address = address).ToList()
-            Console.WriteLine("{0}: {1} {2}", address, command, data)
+            If command <> 3 Then Console.WriteLine("{0}: {1} {2}", address, command, data)
             Select Case command
                 Case 1
                     If data >= 1 AndAlso data <= 8 Then u.Mask = u.Mask Or CByte(1 << (data - 1))
