@@ -19,10 +19,7 @@ Public Class Helpers
 
     ''' <summary>Writes Send.ini and cfl, then shows Mainfrm as the program's start does.</summary>
     Public Sub Start(ByVal language As String, ByVal ParamArray rows()() As String)
-        For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-            f.Dispose()
-        Next
-        Forms.Mainfrm = Nothing : Forms.shezhi = Nothing : Forms.tishi = Nothing : Forms.tishi1 = Nothing : Forms.Form2 = Nothing
+        CloseForms()
         IO.File.WriteAllLines(Application.StartupPath & "/Send.ini", {"[语言]", "Language=" & language, "[串口]", "COM=" & Port, "Baud rate=9600"})
         Using conn As New Mono.Data.Sqlite.SqliteConnection("Data Source=cfl.mdb")
             conn.Open()
@@ -115,11 +112,16 @@ Public Class Helpers
         Return seen
     End Function
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    ''' <summary>Disposes every open window and drops the default instances, as a new start has none.</summary>
+    Private Shared Sub CloseForms()
         For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
             f.Dispose()
         Next
-        Forms.Mainfrm = Nothing
+        Forms.Mainfrm = Nothing : Forms.shezhi = Nothing : Forms.tishi = Nothing : Forms.tishi1 = Nothing : Forms.Form2 = Nothing
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseForms()
         For Each p In procs.Where(Function(x) Not x.HasExited)
             p.Kill()
         Next
