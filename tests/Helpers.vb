@@ -7,7 +7,9 @@
 Public Class Helpers
     Implements IDisposable
 
-    Private ReadOnly procs As New List(Of Diagnostics.Process)
+    ' Ids of the line's socat and of the stand-in units, started with Shell: the program's stand-in
+    ' for Process.Start makes System.Diagnostics.Process ambiguous here.
+    Private ReadOnly lines As New List(Of Integer), units As New List(Of Integer)
     Public Port As String
 
     ''' <summary>The program's default form instances, as My.Forms serves them to its own code.</summary>
@@ -44,14 +46,14 @@ Public Class Helpers
 
     ''' <summary>Starts a pty pair and the stand-in units on its far end; Port is the near end.</summary>
     Public Sub Line(ByVal ParamArray addresses() As Integer)
-        Port = "/tmp/dykzq-test-" & Diagnostics.Process.GetCurrentProcess().Id & "-" & procs.Count
-        procs.Add(Diagnostics.Process.Start("socat", "pty,raw,echo=0,link=" & Port & " pty,raw,echo=0,link=" & Port & "u"))
+        Port = "/tmp/dykzq-test-" & Guid.NewGuid().ToString("N")
+        lines.Add(Shell("socat pty,raw,echo=0,link=" & Port & " pty,raw,echo=0,link=" & Port & "u", AppWinStyle.Hide))
         Dim until = DateTime.Now.AddSeconds(5)
         While Not IO.File.Exists(Port & "u") AndAlso DateTime.Now < until
             Threading.Thread.Sleep(20)
         End While
         If addresses.Length > 0 Then
-            procs.Add(Diagnostics.Process.Start("mono", "units.exe " & Port & "u 9600 " & String.Join(" ", addresses)))
+            units.Add(Shell("mono units.exe " & Port & "u 9600 " & String.Join(" ", addresses), AppWinStyle.Hide))
             Threading.Thread.Sleep(1500)
         End If
     End Sub
@@ -76,9 +78,12 @@ Public Class Helpers
 
     ' Stops the stand-in units; the line stays.
     Public Sub StopUnits()
-        For Each p In procs.Where(Function(x) x.StartInfo.FileName = "mono" AndAlso Not x.HasExited)
-            p.Kill()
-        Next
+        EndProcesses(units)
+    End Sub
+
+    Private Shared Sub EndProcesses(ByVal ids As List(Of Integer))
+        If ids.Count > 0 Then Shell("kill " & String.Join(" ", ids), AppWinStyle.Hide, True)
+        ids.Clear()
     End Sub
 
     ''' <summary>Lets the program's timers and windows run for ms milliseconds.</summary>
@@ -122,8 +127,7 @@ Public Class Helpers
 
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseForms()
-        For Each p In procs.Where(Function(x) Not x.HasExited)
-            p.Kill()
-        Next
+        EndProcesses(units)
+        EndProcesses(lines)
     End Sub
 End Class

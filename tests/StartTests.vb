@@ -57,16 +57,30 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub WebLinks_HandTheAddressToProcessStart()
+    Public Sub WebLinks_HandTheAddressToTheOpener()
         Start("English", Row(11))
-        ' Mono 6.8's shell execute here refuses every document and URL, so Process.Start's own error
-        ' shows that the click reached it; its stack names the handler.
-        For Each link In {Forms.Mainfrm.LinkLabel1, Forms.Mainfrm.LinkLabel2}
+        ' A stand-in xdg-open first on PATH writes down each address it is handed.
+        Dim dir = Application.StartupPath & "/opener", opened = dir & "/opened"
+        IO.Directory.CreateDirectory(dir)
+        IO.File.Delete(opened)
+        IO.File.WriteAllText(dir & "/xdg-open", "#!/bin/sh" & vbLf & "echo ""$@"" >> " & opened & vbLf)
+        Shell("chmod +x " & dir & "/xdg-open", AppWinStyle.Hide, True)
+        Dim path = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", dir & ":" & path)
+        Try
             Dim clicked = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Dim e = Record.Exception(Sub() clicked.Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))}))
-            Assert.IsType(Of ComponentModel.Win32Exception)(e.InnerException)
-            Assert.Contains(link.Name & "_LinkClicked", e.InnerException.StackTrace)
-            Assert.Contains("Process.Start", e.InnerException.StackTrace)
-        Next
+            Dim links = {Forms.Mainfrm.LinkLabel1, Forms.Mainfrm.LinkLabel2}
+            For n = 1 To 2
+                clicked.Invoke(links(n - 1), {New LinkLabelLinkClickedEventArgs(links(n - 1).Links(0))})
+                Dim until = DateTime.Now.AddSeconds(5)
+                While (Not IO.File.Exists(opened) OrElse IO.File.ReadAllLines(opened).Length < n) AndAlso DateTime.Now < until
+                    Pump(20)
+                End While
+            Next
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+        End Try
+        Assert.Equal({"www.partner-site.example", "www.company-site.example"}, IO.File.ReadAllLines(opened))
+        Assert.True(Forms.Mainfrm.Visible)
     End Sub
 End Class
