@@ -362,13 +362,13 @@ Partial Public Class Mainfrm
 
             End If
         End If
-        ' Timer2 starts and these colours apply whether or not the port is open. They also
-        ' overwrite the red set on Button13 at the top, so Button12 ends up red.
+        ' Timer2 starts and these colours apply whether or not the port is open. They keep the red
+        ' set on Button13 at the top.
         Timer2.Start()
         Button15.ForeColor = Color.White
         Button14.ForeColor = Color.White
-        Button13.ForeColor = Color.White
-        Button12.ForeColor = Color.Red
+        Button13.ForeColor = Color.Red
+        Button12.ForeColor = Color.White
 
         ' Button13 sends 3, 1 where Button12 sends 4, 1. a(0) is left as it stands.
         a(1) = 3

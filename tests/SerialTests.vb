@@ -89,6 +89,8 @@ Public Class SerialTests
         Forms.Mainfrm.Button13.PerformClick()
         Pump(500)
         Assert.Contains("B  3  1  B  3  5" & vbCrLf, Monitor())
+        Assert.Equal(Color.Red, Forms.Mainfrm.Button13.ForeColor)
+        Assert.Equal(Color.White, Forms.Mainfrm.Button12.ForeColor)
         Quiet()
         Forms.Mainfrm.Button12.PerformClick()
         Pump(500)
