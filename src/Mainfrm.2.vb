@@ -85,7 +85,7 @@ Partial Public Class Mainfrm
             shezhi.TabPage3.Text = "地址设置"
             shezhi.TabPage4.Text = "时间设置"
             shezhi.TabPage5.Text = "设备名称"
-
+            shezhi.TabPage6.Text = "备注"
 
             shezhi.Label1.Text = "串口号："
             shezhi.Label2.Text = "波特率："
