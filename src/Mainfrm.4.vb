@@ -22,15 +22,18 @@ Partial Public Class Mainfrm
                 ' A frame is address, command, data. a(2) is not set here, so it carries whatever
                 ' the last frame left, normally 1 from the status poll.
                 a(1) = 6
-                Comm1.Write(a, 0, 3)
-                If Combox1.Text = "English" Then
-                    shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbNewLine)
-                Else
-                    shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbNewLine)
-                End If
-                Timer8.Start()
+                Try
+                    Comm1.Write(a, 0, 3)
+                    If Combox1.Text = "English" Then
+                        shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbNewLine)
+                    Else
+                        shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbNewLine)
+                    End If
+                Finally
+                    Timer8.Start()
 
-                Button19.Enabled = True
+                    Button19.Enabled = True
+                End Try
             End If
 
         Else

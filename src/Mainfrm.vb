@@ -569,7 +569,8 @@ Partial Public Class Mainfrm
     Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
 
         If Comm1.IsOpen Then
-            ' Button10 stays disabled until the frame has been sent and logged.
+            ' Button10 stays disabled until the frame has been sent and logged, or the write has
+            ' failed.
             Button10.Enabled = False
             Button19.ForeColor = Color.Red
             Button10.ForeColor = Color.White '全开
@@ -582,15 +583,18 @@ Partial Public Class Mainfrm
                 ' Only a(1) changes here, so a(0) and a(2) keep their earlier values. If
                 ' Button10_Click was the last to set a(2), this frame ends in 255.
                 a(1) = 7
-                Comm1.Write(a, 0, 3)
-                If Combox1.Text = "English" Then
-                    ' Hex adds no padding: 255 logs as "FF" and 7 as "7".
-                    shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
-                Else
-                    shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
-                End If
-                Timer8.Start()
-                Button10.Enabled = True
+                Try
+                    Comm1.Write(a, 0, 3)
+                    If Combox1.Text = "English" Then
+                        ' Hex adds no padding: 255 logs as "FF" and 7 as "7".
+                        shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                    Else
+                        shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                    End If
+                Finally
+                    Timer8.Start()
+                    Button10.Enabled = True
+                End Try
             End If
         Else
             If Combox1.Text = "Chinese" Then
