@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Reads and writes keys of an INI file such as Send.ini: "[section]" lines, then "key=value" lines.
 ''' </summary>
-Module Module1
+Module IniFile
 
     ''' <summary>
     ''' Returns the value of key in section, or def when the file, the section or the key is missing.
