@@ -276,7 +276,7 @@ Partial Public Class Mainfrm
 
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged_1(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         ' Polling stops so that no query goes out with the previous address while the new one is
         ' loaded.
         Timer8.Stop()

@@ -209,10 +209,10 @@ Partial Public Class Mainfrm
 
 #Region "COMBOX1改变事件"
     ''' <summary>
-    ''' This handles the language box Combox1, not the device box ComboBox1. A language change
-    ''' re-reads the current device's row so default channel names follow the language.
+    ''' A language change re-reads the current device's row (ComboBox1) so default channel names
+    ''' follow the language.
     ''' </summary>
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combox1.SelectedIndexChanged
+    Private Sub Combox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combox1.SelectedIndexChanged
         strConn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=cfl.mdb"
         sqlStr = "SELECT ID from cfl ORDER BY ID ASC"
         Dim conn As New OleDbConnection(strConn.ConnectionString)
