@@ -41,12 +41,12 @@ Partial Public Class Mainfrm
         shezhi.Show()
         shezhi.Activate()
         Button1.ForeColor = Color.Red
-        a(1) = 4
-        a(2) = 1
+        Frame(1) = 4
+        Frame(2) = 1
         ' The settings window opens and the button turns red even when the port is closed. Only
         ' the write is skipped, and no warning is shown here.
         If Comm1.IsOpen = True Then
-            Comm1.Write(a, 0, 3)
+            Comm1.Write(Frame, 0, 3)
         End If
         ' Index 1 picks the English labels. Any other index, including -1 with nothing selected,
         ' gives the Chinese ones. The other handlers test Combox1.Text instead, so the item order
@@ -175,18 +175,18 @@ Partial Public Class Mainfrm
 
     Private Sub Btn9_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn9.Click
         If Comm1.IsOpen = True Then
-            a(2) = &H11
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = &H11
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             ' The log language needs an exact match on "English", while the warning below needs an
             ' exact match on "Chinese". Any other text, including empty, logs in Chinese but warns
             ' in English.
             If Combox1.Text = "English" Then
-                ' Hex gives no leading zero, so with a(1) = 1 and a(2) = &H11 the line ends "1
+                ' Hex gives no leading zero, so with Frame(1) = 1 and Frame(2) = &H11 the line ends "1
                 ' 11", not "01  11".
-                shezhi.Txtshuchu.AppendText("Send:" + Hex(a(0)) + "  " + Hex(a(1)) + "  " + Hex(a(2)) + vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" + Hex(Frame(0)) + "  " + Hex(Frame(1)) + "  " + Hex(Frame(2)) + vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" + Hex(a(0)) + "  " + Hex(a(1)) + "  " + Hex(a(2)) + vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" + Hex(Frame(0)) + "  " + Hex(Frame(1)) + "  " + Hex(Frame(2)) + vbCrLf)
             End If
 
         Else
@@ -212,24 +212,24 @@ Partial Public Class Mainfrm
     End Sub
 
     Private Sub Btn1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        a(1) = 1
-        a(2) = 1
+        Frame(1) = 1
+        Frame(2) = 1
         If Comm1.IsOpen = True Then
-            Comm1.Write(a, 0, 3)
+            Comm1.Write(Frame, 0, 3)
         End If
     End Sub
 
     Private Sub Btn2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn2.Click
         If Comm1.IsOpen = True Then
-            ' This handler sends 2 in a(2). Btn9 sends &H11, Btn10 sends &H12, and all three set
-            ' a(1) to 1.
-            a(2) = &H2
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            ' This handler sends 2 in Frame(2). Btn9 sends &H11, Btn10 sends &H12, and all three set
+            ' Frame(1) to 1.
+            Frame(2) = &H2
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If Combox1.Text = "English" Then
-                shezhi.Txtshuchu.AppendText("Send:" + Hex(a(0)) + "  " + Hex(a(1)) + "  " + Hex(a(2)) + vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" + Hex(Frame(0)) + "  " + Hex(Frame(1)) + "  " + Hex(Frame(2)) + vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" + Hex(a(0)) + "  " + Hex(a(1)) + "  " + Hex(a(2)) + vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" + Hex(Frame(0)) + "  " + Hex(Frame(1)) + "  " + Hex(Frame(2)) + vbCrLf)
             End If
 
         Else
@@ -254,13 +254,13 @@ Partial Public Class Mainfrm
 
     Private Sub Btn10_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn10.Click
         If Comm1.IsOpen = True Then
-            a(2) = &H12
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = &H12
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If Combox1.Text = "English" Then
-                shezhi.Txtshuchu.AppendText("Send:" + Hex(a(0)) + "  " + Hex(a(1)) + "  " + Hex(a(2)) + vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" + Hex(Frame(0)) + "  " + Hex(Frame(1)) + "  " + Hex(Frame(2)) + vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" + Hex(a(0)) + "  " + Hex(a(1)) + "  " + Hex(a(2)) + vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" + Hex(Frame(0)) + "  " + Hex(Frame(1)) + "  " + Hex(Frame(2)) + vbCrLf)
             End If
 
         Else
@@ -284,7 +284,7 @@ Partial Public Class Mainfrm
     End Sub
 
     ''' <summary>
-    ''' Sends 8, 1 in a(1) and a(2), leaves a(0) unchanged, and logs the three bytes.
+    ''' Sends 8, 1 in Frame(1) and Frame(2), leaves Frame(0) unchanged, and logs the three bytes.
     ''' </summary>
     Private Sub Button11_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         If Comm1.IsOpen = True Then
@@ -293,14 +293,14 @@ Partial Public Class Mainfrm
             Button11.ForeColor = Color.Red
             Button10.ForeColor = Color.White
             Button19.ForeColor = Color.White
-            a(1) = &H8
-            a(2) = 1
+            Frame(1) = &H8
+            Frame(2) = 1
             If Comm1.IsOpen = True Then
-                Comm1.Write(a, 0, 3)
+                Comm1.Write(Frame, 0, 3)
                 If Combox1.Text = "English" Then
-                    shezhi.Txtshuchu.AppendText("Send:" + Hex(a(0)) + "  " + Hex(a(1)) + "  " + Hex(a(2)) + vbCrLf)
+                    shezhi.Txtshuchu.AppendText("Send:" + Hex(Frame(0)) + "  " + Hex(Frame(1)) + "  " + Hex(Frame(2)) + vbCrLf)
                 Else
-                    shezhi.Txtshuchu.AppendText("发送:" + Hex(a(0)) + "  " + Hex(a(1)) + "  " + Hex(a(2)) + vbCrLf)
+                    shezhi.Txtshuchu.AppendText("发送:" + Hex(Frame(0)) + "  " + Hex(Frame(1)) + "  " + Hex(Frame(2)) + vbCrLf)
                 End If
             End If
         Else
@@ -324,10 +324,10 @@ Partial Public Class Mainfrm
     End Sub
 
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        a(0) = shezhi.TextBox1.Text
-        a(1) = 1
-        a(2) = &H15
-        Comm1.Write(a, 0, 3)
+        Frame(0) = shezhi.TextBox1.Text
+        Frame(1) = 1
+        Frame(2) = &H15
+        Comm1.Write(Frame, 0, 3)
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
@@ -370,21 +370,21 @@ Partial Public Class Mainfrm
         Button13.ForeColor = Color.Red
         Button12.ForeColor = Color.White
 
-        ' Button13 sends 3, 1 where Button12 sends 4, 1. a(0) is left as it stands.
-        a(1) = 3
-        a(2) = 1
+        ' Button13 sends 3, 1 where Button12 sends 4, 1. Frame(0) is left as it stands.
+        Frame(1) = 3
+        Frame(2) = 1
 
         If Comm1.IsOpen = True Then
-            Flag = 0
+            Spin = 0
             ' This count to 2001 is a busy delay before the write. Its length depends on CPU speed
             ' rather than a fixed time, and the UI thread is blocked while it runs.
-            While Flag <= 2000
-                Flag = Flag + 1
+            While Spin <= 2000
+                Spin = Spin + 1
             End While
-            Comm1.Write(a, 0, 3)
+            Comm1.Write(Frame, 0, 3)
             ' This adds to Text with no "Send:" prefix and no line break, so successive entries
             ' join on one line, unlike the AppendText logs elsewhere.
-            shezhi.Txtshuchu.Text = shezhi.Txtshuchu.Text + Hex(a(0)) + "  " + Hex(a(1)) + "  " + Hex(a(2))
+            shezhi.Txtshuchu.Text = shezhi.Txtshuchu.Text + Hex(Frame(0)) + "  " + Hex(Frame(1)) + "  " + Hex(Frame(2))
 
         End If
     End Sub
@@ -420,19 +420,19 @@ Partial Public Class Mainfrm
         Button13.ForeColor = Color.White
         Button12.ForeColor = Color.Red
 
-        a(1) = 4
-        a(2) = 1
+        Frame(1) = 4
+        Frame(2) = 1
 
         If Comm1.IsOpen = True Then
-            Flag = 0
+            Spin = 0
             ' Same busy delay as in Button13_Click, so it is just as dependent on CPU speed and
             ' blocks the UI thread just as long.
-            While Flag <= 2000
-                Flag = Flag + 1
+            While Spin <= 2000
+                Spin = Spin + 1
             End While
-            Comm1.Write(a, 0, 3)
+            Comm1.Write(Frame, 0, 3)
             ' Same as in Button13_Click: no prefix and no line break.
-            shezhi.Txtshuchu.Text = shezhi.Txtshuchu.Text + Hex(a(0)) + "  " + Hex(a(1)) + "  " + Hex(a(2))
+            shezhi.Txtshuchu.Text = shezhi.Txtshuchu.Text + Hex(Frame(0)) + "  " + Hex(Frame(1)) + "  " + Hex(Frame(2))
 
         End If
         ' These repeat the colours set after the warning, so the final state is the same either
@@ -493,19 +493,19 @@ Partial Public Class Mainfrm
     End Sub
 
     ''' <summary>
-    ''' Sends 1, 1 in a(1) and a(2) and logs the three bytes, or warns when the port is closed.
+    ''' Sends 1, 1 in Frame(1) and Frame(2) and logs the three bytes, or warns when the port is closed.
     ''' </summary>
     Private Sub Btn1_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn1.Click
 
         If Comm1.IsOpen = True Then
 
-            a(2) = 1
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = 1
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If Combox1.Text = "English" Then
-                shezhi.Txtshuchu.AppendText("Send:" + Hex(a(0)) + "  " + Hex(a(1)) + "  " + Hex(a(2)) + vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" + Hex(Frame(0)) + "  " + Hex(Frame(1)) + "  " + Hex(Frame(2)) + vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" + Hex(a(0)) + "  " + Hex(a(1)) + "  " + Hex(a(2)) + vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" + Hex(Frame(0)) + "  " + Hex(Frame(1)) + "  " + Hex(Frame(2)) + vbCrLf)
             End If
 
         Else

@@ -4,26 +4,26 @@ Partial Public Class Mainfrm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Sends command byte 3 with a(1) = 1. Every channel button repeats this pattern; only the
-    ''' value put into a(2) changes.
+    ''' Sends command byte 3 with Frame(1) = 1. Every channel button repeats this pattern; only the
+    ''' value put into Frame(2) changes.
     ''' </summary>
     Private Sub Btn3_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn3.Click
         ' SerialPort.Write throws InvalidOperationException on a closed port, so the send happens
         ' only after this check.
         If (Comm1.IsOpen = True) Then
-            ' a is shared by every button, and a(0) is never set in these handlers. Each frame
-            ' carries whatever a(0) already holds; only a(1) and a(2) are overwritten before the
-            ' write.
-            a(2) = 3
-            a(1) = 1
-            ' Writes exactly the first three elements, so a must hold at least three.
-            Comm1.Write(a, 0, 3)
+            ' Frame is shared by every button, and Frame(0) is never set in these handlers. Each
+            ' frame carries whatever Frame(0) already holds; only Frame(1) and Frame(2) are
+            ' overwritten before the write.
+            Frame(2) = 3
+            Frame(1) = 1
+            ' Writes exactly the first three elements, so Frame must hold at least three.
+            Comm1.Write(Frame, 0, 3)
             If (Combox1.Text = "English") Then
-                ' The log is built from a after the write, so it shows the bytes just sent. Hex
-                ' does not pad: a(1) = 1 logs as "1", not "01".
-                shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                ' The log is built from Frame after the write, so it shows the bytes just sent. Hex
+                ' does not pad: Frame(1) = 1 logs as "1", not "01".
+                shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             End If
         Else
             If (Combox1.Text = "Chinese") Then
@@ -54,13 +54,13 @@ Partial Public Class Mainfrm
     ''' </summary>
     Private Sub Btn4_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn4.Click
         If (Comm1.IsOpen = True) Then
-            a(2) = 4
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = 4
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If (Combox1.Text = "English") Then
-                shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             End If
         Else
             If (Combox1.Text = "Chinese") Then
@@ -85,13 +85,13 @@ Partial Public Class Mainfrm
     ''' </summary>
     Private Sub Btn12_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn12.Click
         If (Comm1.IsOpen = True) Then
-            a(2) = 20
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = 20
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If (Combox1.Text = "English") Then
-                shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             End If
         Else
             If (Combox1.Text = "Chinese") Then
@@ -116,13 +116,13 @@ Partial Public Class Mainfrm
     ''' </summary>
     Private Sub Btn5_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn5.Click
         If (Comm1.IsOpen = True) Then
-            a(2) = 5
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = 5
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If (Combox1.Text = "English") Then
-                shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             End If
         Else
             If (Combox1.Text = "Chinese") Then
@@ -147,13 +147,13 @@ Partial Public Class Mainfrm
     ''' </summary>
     Private Sub Btn13_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn13.Click
         If (Comm1.IsOpen = True) Then
-            a(2) = 21
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = 21
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If (Combox1.Text = "English") Then
-                shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             End If
         Else
             If (Combox1.Text = "Chinese") Then
@@ -178,13 +178,13 @@ Partial Public Class Mainfrm
     ''' </summary>
     Private Sub Btn6_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn6.Click
         If (Comm1.IsOpen = True) Then
-            a(2) = 6
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = 6
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If (Combox1.Text = "English") Then
-                shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             End If
         Else
             If (Combox1.Text = "Chinese") Then
@@ -209,13 +209,13 @@ Partial Public Class Mainfrm
     ''' </summary>
     Private Sub Btn14_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn14.Click
         If (Comm1.IsOpen = True) Then
-            a(2) = 22
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = 22
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If (Combox1.Text = "English") Then
-                shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             End If
         Else
             If (Combox1.Text = "Chinese") Then
@@ -240,13 +240,13 @@ Partial Public Class Mainfrm
     ''' </summary>
     Private Sub Btn7_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn7.Click
         If (Comm1.IsOpen = True) Then
-            a(2) = 7
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = 7
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If (Combox1.Text = "English") Then
-                shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             End If
         Else
             If (Combox1.Text = "Chinese") Then
@@ -271,13 +271,13 @@ Partial Public Class Mainfrm
     ''' </summary>
     Private Sub Btn15_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn15.Click
         If (Comm1.IsOpen = True) Then
-            a(2) = 23
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = 23
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If (Combox1.Text = "English") Then
-                shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             End If
         Else
             If (Combox1.Text = "Chinese") Then
@@ -302,13 +302,13 @@ Partial Public Class Mainfrm
     ''' </summary>
     Private Sub Btn8_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn8.Click
         If (Comm1.IsOpen = True) Then
-            a(2) = 8
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = 8
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If (Combox1.Text = "English") Then
-                shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             End If
         Else
             If (Combox1.Text = "Chinese") Then
@@ -333,13 +333,13 @@ Partial Public Class Mainfrm
     ''' </summary>
     Private Sub Btn16_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn16.Click
         If (Comm1.IsOpen = True) Then
-            a(2) = 24
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = 24
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
             If (Combox1.Text = "English") Then
-                shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
             End If
         Else
             If (Combox1.Text = "Chinese") Then

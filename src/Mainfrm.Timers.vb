@@ -18,16 +18,16 @@ Partial Public Class Mainfrm
                 ' Polling is stopped around the write so that a status query and its reply cannot
                 ' interleave with this frame.
                 Timer8.Stop()
-                Count1 = 0
-                ' A frame is address, command, data. a(2) is not set here, so it carries whatever
+                Misses = 0
+                ' A frame is address, command, data. Frame(2) is not set here, so it carries whatever
                 ' the last frame left, normally 1 from the status poll.
-                a(1) = 6
+                Frame(1) = 6
                 Try
-                    Comm1.Write(a, 0, 3)
+                    Comm1.Write(Frame, 0, 3)
                     If Combox1.Text = "English" Then
-                        shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbNewLine)
+                        shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbNewLine)
                     Else
-                        shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbNewLine)
+                        shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbNewLine)
                     End If
                 Finally
                     Timer8.Start()
@@ -65,16 +65,16 @@ Partial Public Class Mainfrm
 
 
         If Comm1.IsOpen = True Then
-            ' a is shared by every sender, so &H13 stays in a(2) until the next frame overwrites
+            ' Frame is shared by every sender, so &H13 stays in Frame(2) until the next frame overwrites
             ' it. Polling keeps running during this write.
-            a(2) = &H13
-            a(1) = 1
-            Comm1.Write(a, 0, 3)
+            Frame(2) = &H13
+            Frame(1) = 1
+            Comm1.Write(Frame, 0, 3)
 
             If Combox1.Text = "English" Then
-                shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbNewLine)
+                shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbNewLine)
             Else
-                shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbNewLine)
+                shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbNewLine)
             End If
 
         Else
@@ -110,27 +110,27 @@ Partial Public Class Mainfrm
     Private Sub Timer8_Tick(sender As Object, e As EventArgs) Handles Timer8.Tick
         If Comm1.IsOpen = True Then
             '状态
-            a(1) = 3
-            a(2) = 1
-            Comm1.Write(a, 0, 3)
-            Flag = 0
+            Frame(1) = 3
+            Frame(2) = 1
+            Comm1.Write(Frame, 0, 3)
+            Spin = 0
             ' Spins 1001 iterations to let the unit answer before the buffer is checked. The wait
             ' is a loop count, not a fixed time.
-            While (Flag <= 1000)
-                Flag += 1
+            While (Spin <= 1000)
+                Spin += 1
             End While
             ' Only an exact three-byte reply is parsed; any other count is a miss. The buffer is
             ' discarded below, so leftovers never reach the next tick.
             If Comm1.BytesToRead = 3 Then
-                b(0) = Comm1.ReadByte()
-                b(1) = Comm1.ReadByte()
-                b(2) = Comm1.ReadByte()
+                Reply(0) = Comm1.ReadByte()
+                Reply(1) = Comm1.ReadByte()
+                Reply(2) = Comm1.ReadByte()
                 ' Reply layout is byte 0 address, byte 1 command, byte 2 data. Command 3 carries
                 ' one bit per channel, from bit 7 for Btn8/Btn16 down to bit 0 for Btn1/Btn9.
-                If b(1) = 3 Then
-                    Label10.Text = b(1).ToString
-                    Label13.Text = b(2).ToString
-                    Data = b(2)
+                If Reply(1) = 3 Then
+                    Label10.Text = Reply(1).ToString
+                    Label13.Text = Reply(2).ToString
+                    Data = Reply(2)
                     ' A set bit makes the upper button red and the lower one white; a clear bit
                     ' does the reverse.
                     If (Data And &H80) > 0 Then
@@ -231,25 +231,25 @@ Partial Public Class Mainfrm
                         Button11.ForeColor = Color.White
                     End If
 
-                ElseIf b(1) = 4 Then
+                ElseIf Reply(1) = 4 Then
                     ' A command 4 reply carries the interval in byte 2, which is shown here and
                     ' copied to the settings window.
-                    Label11.Text = b(2)
+                    Label11.Text = Reply(2)
                     shezhi.Cmbshijian.Text = Label11.Text '时间隔
                 End If
 
             Else
-                Count1 += 1
+                Misses += 1
 
             End If
 
             ' Discarding even after a good read drops any late or duplicate bytes.
             Comm1.DiscardInBuffer()
         End If
-        ' Count1 is cleared by Timer1 and by Button10, so this fires after more than 30 misses
+        ' Misses is cleared by Timer1 and by Button10, so this fires after more than 30 misses
         ' between resets.
-        If Count1 > 30 Then
-            Count1 = 0
+        If Misses > 30 Then
+            Misses = 0
             Timer8.Stop()
             Form2.Hide()
             ' Or evaluates both operands, so the Chinese box and then the English box are both
@@ -304,7 +304,7 @@ Partial Public Class Mainfrm
             Dim IDS = reader(0).ToString
             ' The ID becomes the address byte of every frame. An ID outside 0 to 255, or a
             ' non-numeric one, makes CType throw.
-            a(0) = CType(IDS, Byte)
+            Frame(0) = CType(IDS, Byte)
             If reader(1).ToString = "通道1" Then
                 If Combox1.Text = "Chinese" Then
                     Button2.Text = "通道1"
@@ -411,43 +411,43 @@ Partial Public Class Mainfrm
 
         ' Command 4 asks for the interval. Its reply is left in the buffer for Timer2 to read.
         If Comm1.IsOpen = True Then
-            a(1) = 4
-            a(2) = 1
+            Frame(1) = 4
+            Frame(2) = 1
             If Comm1.IsOpen = True Then
-                Flag = 0
-                While (Flag <= 1000)
-                    Flag += 1
+                Spin = 0
+                While (Spin <= 1000)
+                    Spin += 1
                 End While
 
-                Comm1.Write(a, 0, 3)
-                shezhi.Txtshuchu.Text = shezhi.Txtshuchu.Text & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2))
+                Comm1.Write(Frame, 0, 3)
+                shezhi.Txtshuchu.Text = shezhi.Txtshuchu.Text & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2))
             End If
         End If
     End Sub
     Private Sub Timer16_Tick(sender As Object, e As EventArgs) Handles Timer16.Tick
         If Comm1.IsOpen = True Then
 
-            ' Addresses 11 to 255 are probed. At 256 the scan ends and Count is set to 10, so the
+            ' Addresses 11 to 255 are probed. At 256 the scan ends and ScanAddress is set to 10, so the
             ' increment below starts the next scan at 11.
-            If Count >= 11 And Count <= 255 Then
-                c(0) = Count
+            If ScanAddress >= 11 And ScanAddress <= 255 Then
+                Probe(0) = ScanAddress
 
             End If
-            c(1) = 3
-            c(2) = 1
-            Comm1.Write(c, 0, 3)
-            Flag = 0
-            While (Flag <= 2000)
-                Flag += 1
+            Probe(1) = 3
+            Probe(2) = 1
+            Comm1.Write(Probe, 0, 3)
+            Spin = 0
+            While (Spin <= 2000)
+                Spin += 1
             End While
             ' Any reply of three or more bytes counts as a unit being present, unlike the
             ' exact-length check used when polling.
             If Comm1.BytesToRead >= 3 Then
-                ComboBox2.Items.Add(Count - 1)
+                ComboBox2.Items.Add(ScanAddress - 1)
             End If
             Comm1.DiscardInBuffer()
         End If
-        If Count >= 256 Then
+        If ScanAddress >= 256 Then
             Timer16.Stop()
             Form2.Hide()
             If ComboBox2.Items.Count <= 0 Then
@@ -542,16 +542,16 @@ Partial Public Class Mainfrm
                 ComboBox1.DisplayMember = "ID"
                 cn.Close()
             End If
-            Count = 10
+            ScanAddress = 10
         End If
-        Count += 1
+        ScanAddress += 1
         If Comm1.IsOpen = True Then
             Comm1.DiscardInBuffer()
         End If
     End Sub
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-        ' This periodic reset makes Count1 count misses within one Timer1 interval.
-        Count1 = 0
+        ' This periodic reset makes Misses count the misses within one Timer1 interval.
+        Misses = 0
     End Sub
 
     Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick

@@ -2,11 +2,12 @@ Imports System.Data.OleDb
 Partial Public Class Mainfrm
     Inherits System.Windows.Forms.Form
 
-    ' a is the frame every sender fills (address, command, data), b the polled reply, c the search
-    ' probe. Count is the next address Timer16 probes, Count1 the misses Timer8 counts.
-    Friend a(2), b(2), c(2) As Byte
-    Friend Flag, Count1, Data As Integer
-    Friend Count As Integer = 11
+    ' Frame is what every sender fills (address, command, data), Reply the polled reply, Probe the
+    ' search probe. ScanAddress is the next address Timer16 probes, Misses the misses Timer8 counts,
+    ' and Spin the count of the busy delays.
+    Friend Frame(2), Reply(2), Probe(2) As Byte
+    Friend Spin, Misses, Data As Integer
+    Friend ScanAddress As Integer = 11
     Friend sqlStr As String
     Friend strConn As New OleDbConnection
 
@@ -521,11 +522,11 @@ Partial Public Class Mainfrm
         Button11.ForeColor = Color.White
 
 
-        ' a(0) is not set here, so the three-byte frame carries whatever a(0) already holds. The
+        ' Frame(0) is not set here, so the three-byte frame carries whatever Frame(0) already holds. The
         ' indicators change colour even when the port is closed; only the write is skipped.
-        a(1) = 1
-        a(2) = 255
-        If Comm1.IsOpen Then Comm1.Write(a, 0, 3)
+        Frame(1) = 1
+        Frame(2) = 255
+        If Comm1.IsOpen Then Comm1.Write(Frame, 0, 3)
     End Sub
 
 #End Region
@@ -576,20 +577,20 @@ Partial Public Class Mainfrm
             Button10.ForeColor = Color.White '全开
             Button11.ForeColor = Color.White '单路停止
             If Comm1.IsOpen Then
-                ' Timer8 is stopped and Count1 reset before the frame goes out, and the timer is
+                ' Timer8 is stopped and Misses reset before the frame goes out, and the timer is
                 ' restarted after. Its count therefore begins again from zero after every all-off.
                 Timer8.Stop()
-                Count1 = 0
-                ' Only a(1) changes here, so a(0) and a(2) keep their earlier values. If
-                ' Button10_Click was the last to set a(2), this frame ends in 255.
-                a(1) = 7
+                Misses = 0
+                ' Only Frame(1) changes here, so Frame(0) and Frame(2) keep their earlier values. If
+                ' Button10_Click was the last to set Frame(2), this frame ends in 255.
+                Frame(1) = 7
                 Try
-                    Comm1.Write(a, 0, 3)
+                    Comm1.Write(Frame, 0, 3)
                     If Combox1.Text = "English" Then
                         ' Hex adds no padding: 255 logs as "FF" and 7 as "7".
-                        shezhi.Txtshuchu.AppendText("Send:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                        shezhi.Txtshuchu.AppendText("Send:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
                     Else
-                        shezhi.Txtshuchu.AppendText("发送:" & Hex(a(0)) & "  " & Hex(a(1)) & "  " & Hex(a(2)) & vbCrLf)
+                        shezhi.Txtshuchu.AppendText("发送:" & Hex(Frame(0)) & "  " & Hex(Frame(1)) & "  " & Hex(Frame(2)) & vbCrLf)
                     End If
                 Finally
                     Timer8.Start()

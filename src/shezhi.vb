@@ -36,14 +36,14 @@ Public Class shezhi
             Tip(tishi, "~~通讯端口未开启！~~", "~~Communications port is not open!~~")
             Return
         End If
-        Mainfrm.a(0) = address
-        Mainfrm.a(1) = command
-        Mainfrm.a(2) = data
-        Mainfrm.Comm1.Write(Mainfrm.a, 0, 3)
+        Mainfrm.Frame(0) = address
+        Mainfrm.Frame(1) = command
+        Mainfrm.Frame(2) = data
+        Mainfrm.Comm1.Write(Mainfrm.Frame, 0, 3)
         If Mainfrm.Combox1.Text = "English" Then
-            Txtshuchu.AppendText("Send:" & Hex(Mainfrm.a(0)) & "  " & Hex(Mainfrm.a(1)) & "  " & Hex(Mainfrm.a(2)) & vbCrLf)
+            Txtshuchu.AppendText("Send:" & Hex(Mainfrm.Frame(0)) & "  " & Hex(Mainfrm.Frame(1)) & "  " & Hex(Mainfrm.Frame(2)) & vbCrLf)
         Else
-            Txtshuchu.AppendText("发送:" & Hex(Mainfrm.a(0)) & "  " & Hex(Mainfrm.a(1)) & "  " & Hex(Mainfrm.a(2)) & vbCrLf)
+            Txtshuchu.AppendText("发送:" & Hex(Mainfrm.Frame(0)) & "  " & Hex(Mainfrm.Frame(1)) & "  " & Hex(Mainfrm.Frame(2)) & vbCrLf)
         End If
     End Sub
 
@@ -102,14 +102,14 @@ Public Class shezhi
             Tip(tishi1, "~~地址须在11-255之间！~~", "~~The address must be 11-255!~~")
             Return
         End If
-        Dim shown As Byte = Mainfrm.a(0)
+        Dim shown As Byte = Mainfrm.Frame(0)
         Send(former, 2, address)
-        Mainfrm.a(0) = shown
+        Mainfrm.Frame(0) = shown
     End Sub
 
     ''' <summary>Gives the unit shown its all-on interval in seconds (command 5).</summary>
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        Send(Mainfrm.a(0), 5, Cmbshijian.Text)
+        Send(Mainfrm.Frame(0), 5, Cmbshijian.Text)
     End Sub
 
     ''' <summary>

@@ -15,7 +15,7 @@ Public Class SerialTests
         Forms.Mainfrm.ComboBox1.SelectedIndex = 1
         Pump(500)
         Assert.Equal("12", Forms.Mainfrm.Label7.Text)
-        Assert.Equal(12, CInt(Forms.Mainfrm.a(0)))
+        Assert.Equal(12, CInt(Forms.Mainfrm.Frame(0)))
         Assert.Equal("Lamp", Forms.Mainfrm.Button2.Text)
         Assert.Equal("1", Forms.Mainfrm.Label11.Text)
         Assert.Equal("1", Forms.shezhi.Cmbshijian.Text)

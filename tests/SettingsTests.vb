@@ -13,7 +13,7 @@ Public Class SettingsTests
         Forms.shezhi.TextBox1.Text = "13"
         Forms.shezhi.Button4.PerformClick()
         Assert.Equal("Send:B  2  D" & vbCrLf, Forms.shezhi.Txtshuchu.Text)
-        Assert.Equal(11, CInt(Forms.Mainfrm.a(0)))
+        Assert.Equal(11, CInt(Forms.Mainfrm.Frame(0)))
         ' The unit now answers at 13: selecting that device gets its interval back.
         Pump(300)
         Quiet()

@@ -13,7 +13,7 @@ Public Class StartTests
         Assert.Equal(2, Forms.Mainfrm.ComboBox1.Items.Count)
         Assert.Equal("11", Forms.Mainfrm.ComboBox1.Text)
         Assert.Equal("Channel 1", Forms.Mainfrm.Button2.Text)
-        Assert.Equal(11, CInt(Forms.Mainfrm.a(0)))
+        Assert.Equal(11, CInt(Forms.Mainfrm.Frame(0)))
         Forms.Mainfrm.ComboBox1.SelectedIndex = 1
         Assert.Equal("Lamp", Forms.Mainfrm.Button2.Text)
     End Sub
