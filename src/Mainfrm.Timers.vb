@@ -47,7 +47,7 @@ Partial Public Class Mainfrm
                 tishi.ShowDialog()
 
             Else
-                tishi.l1.Text = ("~~Communications port is not open!~~")
+                tishi.l1.Text = "~~Communications port is not open!~~"
                 tishi.Button1.Text = "Sure"
                 tishi.Text = "Tip"
                 tishi.TopMost = True
@@ -88,7 +88,7 @@ Partial Public Class Mainfrm
                 tishi.ShowDialog()
 
             Else
-                tishi.l1.Text = ("~~Communications port is not open!~~")
+                tishi.l1.Text = "~~Communications port is not open!~~"
                 tishi.Button1.Text = "Sure"
                 tishi.Text = "Tip"
                 tishi.TopMost = True
@@ -301,10 +301,9 @@ Partial Public Class Mainfrm
         reader = Cmd.ExecuteReader
 
         While reader.Read
-            Dim IDS = reader(0).ToString
             ' The ID becomes the address byte of every frame. An ID outside 0 to 255, or a
             ' non-numeric one, makes CType throw.
-            Frame(0) = CType(IDS, Byte)
+            Frame(0) = CType(reader(0).ToString, Byte)
             If reader(1).ToString = "通道1" Then
                 If Combox1.Text = "Chinese" Then
                     Button2.Text = "通道1"
@@ -458,7 +457,7 @@ Partial Public Class Mainfrm
                     tishi.TopMost = True
                     tishi.ShowDialog()
                 Else
-                    tishi.l1.Text = ("~~No device is connected!~~")
+                    tishi.l1.Text = "~~No device is connected!~~"
                     tishi.Button1.Text = "Sure"
                     tishi.Text = "Tip"
                     tishi.TopMost = True
@@ -473,7 +472,7 @@ Partial Public Class Mainfrm
                     tishi.TopMost = True
                     tishi.ShowDialog()
                 Else
-                    tishi.l1.Text = ("~~Scanning is end!~~")
+                    tishi.l1.Text = "~~Scanning is end!~~"
                     tishi.Button1.Text = "Sure"
                     tishi.Text = "Tip"
                     tishi.TopMost = True
@@ -489,11 +488,9 @@ Partial Public Class Mainfrm
                     Conn.Open()
                     ' The item is selected so that its ID text can be read through ComboBox2.Text.
                     ComboBox2.SelectedIndex = ComboBox2Index
-                    Dim sqlstr2 As String = ComboBox2.Text
-
                     Cmd.CommandText = "SELECT * from cfl where ID=@ID"
                     Cmd.Parameters.Clear()
-                    Cmd.Parameters.Add(New System.Data.OleDb.OleDbParameter("@ID", sqlstr2))
+                    Cmd.Parameters.Add(New System.Data.OleDb.OleDbParameter("@ID", ComboBox2.Text))
                     ComboBox2Index += 1
                     Dim reader As OleDbDataReader
                     reader = Cmd.ExecuteReader()

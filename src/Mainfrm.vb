@@ -16,7 +16,7 @@ Partial Public Class Mainfrm
         ' The settings window is made topmost in Load. Dropping that first keeps it from covering
         ' the quit prompt.
         shezhi.TopMost = False
-        Dim inipath, inipath1 As String
+        Dim inipath As String
         ' Only the exact text "Chinese" picks the Chinese prompt; anything else, an empty box
         ' included, gets the English one.
         If Combox1.Text = "Chinese" Then
@@ -50,10 +50,10 @@ Partial Public Class Mainfrm
             If MsgBox("Do you really want to quit it?", vbYesNo + vbQuestion, "Tip") = vbYes Then '判断用户选择
                 ' As in the Chinese branch, End stops the process after these writes. The settings
                 ' block runs only when the close is cancelled.
-                inipath1 = Application.StartupPath & "\Send.ini"
-                WriteINI("语言", "Language", Combox1.Text, inipath1)
-                WriteINI("串口", "COM", shezhi.Cmbchuankou.Text, inipath1)
-                WriteINI("串口", "Baud rate", shezhi.Cmbbotelv.Text, inipath1)
+                inipath = Application.StartupPath & "\Send.ini"
+                WriteINI("语言", "Language", Combox1.Text, inipath)
+                WriteINI("串口", "COM", shezhi.Cmbchuankou.Text, inipath)
+                WriteINI("串口", "Baud rate", shezhi.Cmbbotelv.Text, inipath)
                 End
 
             Else
