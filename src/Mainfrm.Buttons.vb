@@ -1,5 +1,4 @@
 Partial Public Class Mainfrm
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Btn3 As System.Windows.Forms.Button

@@ -1,7 +1,4 @@
-Imports System.IO.Ports
-
 Partial Public Class Mainfrm
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Sends command byte 3 with Frame(1) = 1. Every channel button repeats this pattern; only the

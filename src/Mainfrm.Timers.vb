@@ -1,7 +1,6 @@
 Imports System.Data.OleDb
 
 Partial Public Class Mainfrm
-    Inherits System.Windows.Forms.Form
 
     Private Sub Button10_Click_1(sender As Object, e As EventArgs) Handles Button10.Click
         '全分
