@@ -123,8 +123,8 @@ Public Class shezhi
             Return
         End If
         Store("UPDATE cfl SET C" & (channel + 1) & "=@Name WHERE ID=@ID", txtCopy.Text, Mainfrm.ComboBox1.Text)
-        Dim names() As Button = {Mainfrm.Button2, Mainfrm.Button3, Mainfrm.Button4, Mainfrm.Button5, Mainfrm.Button6, Mainfrm.Button7, Mainfrm.Button8, Mainfrm.Button9}
-        names(channel).Text = txtCopy.Text
+        Dim buttons() As Button = {Mainfrm.Button2, Mainfrm.Button3, Mainfrm.Button4, Mainfrm.Button5, Mainfrm.Button6, Mainfrm.Button7, Mainfrm.Button8, Mainfrm.Button9}
+        buttons(channel).Text = txtCopy.Text
     End Sub
 
     Private Sub B3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B3.Click
